@@ -4,7 +4,7 @@ Option Explicit On
 ''' <summary>
 ''' Shared state for the whole program. Init must run before m_sheetList or colName is read.
 ''' </summary>
-Module stdData1
+Public Module stdData1
 
     ' public definitions
     Public m_fullPath As String

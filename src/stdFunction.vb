@@ -1,6 +1,6 @@
 Option Explicit On 
 
-Module stdFunction
+Public Module stdFunction
 
     ''' <summary>
     ''' The results leave out the last dot and the last backslash. For example, "C:\dir\file.txt"
