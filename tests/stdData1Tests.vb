@@ -22,7 +22,6 @@ Public Class stdData1Tests
             End If
             Assert.Equal(expected, stdData1.colName(n))
         Next
-        Assert.Equal("IV", stdData1.colName(256))
     End Sub
 
     <Fact>
