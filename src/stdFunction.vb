@@ -20,10 +20,13 @@ Public Module stdFunction
 
         '終端の拡張子を探す
         j = 0
-        ' Only the last dot counts, so "a.b.txt" gives "a.b" and "txt".
+        ' Only the last dot of the file name counts, so "a.b.txt" gives "a.b" and "txt", and a dot
+        ' in a folder name gives no extension.
         For i = n To 1 Step -1
             If Mid(fullpath, i, 1) = "." Then
                 j = i
+                Exit For
+            ElseIf Mid(fullpath, i, 1) = "\" Then
                 Exit For
             End If
         Next
@@ -93,7 +96,7 @@ Public Module stdFunction
     Public Function myQtrim(ByVal s As Object) As String
         Dim n As Integer
         n = Len(s)
-        If Mid(CStr(s), 1, 1) = """" And Mid(CStr(s), n, 1) = """" Then
+        If n > 1 AndAlso Mid(CStr(s), 1, 1) = """" And Mid(CStr(s), n, 1) = """" Then
             Return (Mid(CStr(s), 2, n - 2))
         Else
             Return (CStr(s))
@@ -103,7 +106,7 @@ Public Module stdFunction
 
     ''' <summary>
     ''' Leading spaces, tabs and null characters are skipped. Trailing ones are kept. A string made
-    ''' only of these gives "".
+    ''' only of these gives "". A doubled quote, as PackData writes it, becomes one quote.
     ''' </summary>
     Private Function myTrim(ByVal strbuf As Object) As String
         Dim i As Integer
@@ -124,7 +127,7 @@ Public Module stdFunction
         If (i > n) Then
             myTrim = ""
         Else
-            myTrim = myQtrim(Mid(CStr(strbuf), i))
+            myTrim = myQtrim(Mid(CStr(strbuf), i)).Replace("""""", """")
         End If
     End Function
 

@@ -7,6 +7,7 @@ Public Class stdFunctionTests
     <InlineData("C:file.txt", "C:", "file", "txt")>
     <InlineData("\file.txt", "", "file", "txt")>
     <InlineData("C:\dir\file", "C:\dir", "file", "")>
+    <InlineData("C:\d.x\f", "C:\d.x", "f", "")>
     Public Sub SeparateFromFullPathSplitsFolderNameAndExtension(fullpath As String, dirname As String, fname As String, extname As String)
         Dim d As String = Nothing, f As String = Nothing, x As String = Nothing
 
@@ -21,6 +22,7 @@ Public Class stdFunctionTests
     <InlineData("a,b,", "a|b")>
     <InlineData("a,""b""", "a|b")>
     <InlineData(" a,\tb", "a|b")>
+    <InlineData("""say """"hi"""", ok"",x", "say ""hi"", ok|x")>
     Public Sub GetParmListFromTextDataSplitsOnCommasOutsideQuotes(buf As String, expected As String)
         Dim fields As New List(Of String)
         For Each field As Object In stdFunction.GetParmListFromTextData(buf.Replace("\t", vbTab))
