@@ -136,7 +136,7 @@ Public Module stdFunction
     ''' d. Empty input gives an empty Collection. A trailing comma adds no empty last field.
     ''' </summary>
     Public Function GetParmListFromTextData(ByVal buf As String) As Collection
-        Dim i, j, k As Integer
+        Dim i, j As Integer
         Dim stmp As String
         Dim n As Integer
         Dim ParmList As New Collection
@@ -144,12 +144,11 @@ Public Module stdFunction
         n = Len(buf)
         ' j marks the last comma, so the current field starts at j+1.
         j = 0 ' ","がでてきたところ
-        k = 0
         Dim kakko As Boolean = False
         For i = 1 To n
             If Mid(buf, i, 1) = "," Then
                 If kakko Then
-                    j = j
+                    ' A comma inside quotes belongs to the field.
                 Else
                     j = j + 1
                     If j = i Then
